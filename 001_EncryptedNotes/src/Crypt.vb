@@ -68,7 +68,7 @@ Public Class Crypt
 
                 If Not Value_Encrypted(text) Then
                     Dim encrypted As String
-                    encrypted = Crypt(text, Right(pw, pw.Length - 1))
+                    encrypted = "ENC" & Crypt(text, Right(pw, pw.Length - 1))
 
                     Encrypt = encrypted
                 Else
@@ -110,7 +110,7 @@ Public Class Crypt
         Select Case enctype
             Case Encryption_Type.Two_Way_Encryption_None
                 If Value_Encrypted(text) Then
-                    Decrypt = Decrypt(text, Right(pw, pw.Length - 1))
+                    Decrypt = Decrypt(Mid(text, 4), Right(pw, pw.Length - 1))
                 Else
                     Decrypt = text
                 End If

@@ -9,6 +9,8 @@ Public Class OTPF_Win
     Dim Finish(4) As Boolean
     Dim Progress1, Progress2, Progress3, Progress4, Progress5 As Integer
     Dim Progress As Integer = 0
+    Dim InFile, OutFile As String
+    Dim EncryptFile As Boolean
 
     Private Shared ReadOnly KeyRng As New System.Security.Cryptography.RNGCryptoServiceProvider()
 
@@ -287,5 +289,88 @@ Public Class OTPF_Win
     End Sub
 
     Private Sub SaveKey_Btn_Click(sender As System.Object, e As System.EventArgs) Handles SaveKey_Btn.Click
+        SaveFileDialog1.FileName = ""
+        SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
+        SaveFileDialog1.Filter = "ENotes OTP Key files (.otpcrypt)|*.otpcrypt"
+        If SaveFileDialog1.ShowDialog() = DialogResult.OK AndAlso SaveFileDialog1.FileName <> "" Then
+            KeyGen_Win.SaveKey(RichTextBox2.Text, SaveFileDialog1.FileName)
+        End If
+    End Sub
+
+    Private Sub OutFile_Btn_Click(sender As System.Object, e As System.EventArgs) Handles OutFile_Btn.Click
+        SaveFileDialog1.FileName = ""
+        SaveFileDialog1.Filter = "All Files|*.*"
+        If SaveFileDialog1.ShowDialog() = DialogResult.OK AndAlso SaveFileDialog1.FileName <> "" Then
+            RichTextBox3.Text = SaveFileDialog1.FileName
+        End If
+    End Sub
+
+    Private Sub Encrypt_Btn_Click(sender As System.Object, e As System.EventArgs) Handles Encrypt_Btn.Click
+        StartCrypt(True)
+    End Sub
+
+    Private Sub Decrypt_Btn_Click(sender As System.Object, e As System.EventArgs) Handles Decrypt_Btn.Click
+        StartCrypt(False)
+    End Sub
+
+    ''' <summary>
+    ''' The paths, the key and the mode are copied here, on the UI thread, before Crypt_BW starts.
+    ''' </summary>
+    Sub StartCrypt(ByVal Encrypt As Boolean)
+        If System.IO.File.Exists(RichTextBox1.Text) = False Then
+            MsgBox("That file does not exist")
+        ElseIf RichTextBox3.Text = "" Then
+            MsgBox("Choose the output file")
+        ElseIf RichTextBox2.Text = "" Then
+            MsgBox("Generate the key first")
+        ElseIf Crypt_BW.IsBusy = False Then
+            InFile = RichTextBox1.Text
+            OutFile = RichTextBox3.Text
+            Key = RichTextBox2.Text
+            EncryptFile = Encrypt
+            ProgressBar1.Style = ProgressBarStyle.Marquee
+            Crypt_BW.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' One-time pad over bytes: the Asc value of the key character at the same place is added to
+    ''' (Encrypt) or taken from each byte, modulo 256. Like OTP_Win.Encrypt, nothing is done when
+    ''' the key's length differs from the file's: then it writes nothing and returns False.
+    ''' </summary>
+    Public Function CryptFile(ByVal InFile As String, ByVal Key As String, ByVal OutFile As String, ByVal Encrypt As Boolean) As Boolean
+        Dim Bytes As Byte() = My.Computer.FileSystem.ReadAllBytes(InFile)
+        If Bytes.Length <> Key.Length Then
+            Return False
+        End If
+        For i As Integer = 0 To Bytes.Length - 1
+            If Encrypt Then
+                Bytes(i) = (Bytes(i) + Asc(Key(i))) Mod 256
+            Else
+                Bytes(i) = (Bytes(i) + 256 - Asc(Key(i))) Mod 256
+            End If
+        Next i
+        My.Computer.FileSystem.WriteAllBytes(OutFile, Bytes, False)
+        Return True
+    End Function
+
+    Private Sub Crypt_BW_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles Crypt_BW.DoWork
+        e.Result = CryptFile(InFile, Key, OutFile, EncryptFile)
+    End Sub
+
+    Private Sub Crypt_BW_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Crypt_BW.RunWorkerCompleted
+        ProgressBar1.Style = ProgressBarStyle.Continuous
+        If e.Error IsNot Nothing Then
+            ENotes_Win.ErrMsg("Encrypt/Decrypt failed")
+            ENotes_Win.ErrLog(e.Error.ToString)
+        ElseIf e.Result = True Then
+            MsgBox("Finished!", , "Encrypted Notes")
+        Else
+            MsgBox("The key must have one character for each byte of the file", , "Encrypted Notes")
+        End If
+    End Sub
+
+    Private Sub Cancel_Btn_Click(sender As System.Object, e As System.EventArgs) Handles Cancel_Btn.Click
+        Me.Close()
     End Sub
 End Class

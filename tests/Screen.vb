@@ -1,0 +1,9 @@
+''' <summary>
+''' Answers a message box on the X display the way a user does: xdotool waits for the visible
+''' window named Name (a button's text) and clicks it.
+''' </summary>
+Public Module Screen
+    Public Function ClickWhenShown(ByVal Name As String, Optional ByVal X As Integer = 5, Optional ByVal Y As Integer = 5) As Process
+        Return Process.Start(New ProcessStartInfo("timeout", "60 xdotool search --sync --onlyvisible --name ""^" & Name & "$"" mousemove --window %1 " & X & " " & Y & " click 1") With {.UseShellExecute = False})
+    End Function
+End Module
