@@ -99,7 +99,7 @@ Public Class ENotes_Win
     'Reads a key file written by KeyGen_Win.SaveKey
     Public Function OpenKey(ByVal KeyFile As String) As String
         Try
-            AESCrypt("QWERTYUIOPASDFGHJKLZXCVBNM1234567890QWERTYUIOPASDFGHJKLZXCVBNM1234567890", KeyFile, TempFile2, False)
+            AESCrypt(KeyGen_Win.KeyFileKey, KeyFile, TempFile2, False)
             OpenKey = My.Computer.FileSystem.ReadAllText(TempFile2)
             My.Computer.FileSystem.DeleteFile(TempFile2)
         Catch ex As Exception

@@ -11,6 +11,8 @@ Public Class KeyGen_Win
 
     Dim Key As String
     Dim Num As Integer
+    'The fixed key that key files are encrypted with, read back by ENotes_Win.OpenKey
+    Public Const KeyFileKey As String = "QWERTYUIOPASDFGHJKLZXCVBNM1234567890QWERTYUIOPASDFGHJKLZXCVBNM1234567890"
 
     Private Shared ReadOnly KeyRng As RandomNumberGenerator = RandomNumberGenerator.Create()
 
@@ -175,7 +177,7 @@ Public Class KeyGen_Win
     Public Sub SaveKey(ByVal Key As String, ByVal Location As String)
         Try
             My.Computer.FileSystem.WriteAllText(TempFile1, Key, False)
-            ENotes_Win.AESCrypt("QWERTYUIOPASDFGHJKLZXCVBNM1234567890QWERTYUIOPASDFGHJKLZXCVBNM1234567890", TempFile1, Location, True)
+            ENotes_Win.AESCrypt(KeyFileKey, TempFile1, Location, True)
             My.Computer.FileSystem.DeleteFile(TempFile1)
             MsgBox("Saved Key!", 0, "ENotes - Saved Key")
         Catch ex As Exception
