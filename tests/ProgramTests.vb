@@ -15,32 +15,50 @@ Public Class ProgramTests
         Return Path.Combine(Folder, Name)
     End Function
 
+    'Mono posts every BackgroundWorker's completion to the thread that made the process's first
+    'control, so the program runs on one STA thread that makes that control before any test runs.
+    Private Shared ReadOnly Jobs As New Concurrent.BlockingCollection(Of Action)
+
+    Shared Sub New()
+        Dim Ready As New ManualResetEvent(False)
+        Dim UI As New Thread(Sub()
+                                 Dim First As New Control()
+                                 Ready.Set()
+                                 For Each Job As Action In Jobs.GetConsumingEnumerable()
+                                     Job()
+                                 Next
+                             End Sub) With {.IsBackground = True}
+        UI.SetApartmentState(ApartmentState.STA)
+        UI.Start()
+        Ready.WaitOne()
+    End Sub
+
     ''' <summary>
-    ''' Starts the program as its Main does, on a thread of its own, runs Check on that thread once
+    ''' Starts the program as its Main does, on the program's thread, runs Check on that thread once
     ''' the main window has loaded and the program waits for input, then closes its windows, which
     ''' ends the program.
     ''' </summary>
     Private Shared Sub RunProgram(ByVal Args As String(), ByVal Check As Action)
         Dim Failure As Exception = Nothing
-        Dim UI As New Thread(Sub()
-                                 Dim OnIdle As EventHandler = Nothing
-                                 OnIdle = Sub()
-                                              RemoveHandler System.Windows.Forms.Application.Idle, OnIdle
-                                              Try
-                                                  Check()
-                                              Catch ex As Exception
-                                                  Failure = ex
-                                              End Try
-                                              For Each Open As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
-                                                  Open.Close()
-                                              Next
-                                          End Sub
-                                 AddHandler System.Windows.Forms.Application.Idle, OnIdle
-                                 MyProject.Application.Run(Args)
-                             End Sub)
-        UI.SetApartmentState(ApartmentState.STA)
-        UI.Start()
-        Assert.True(UI.Join(60000))
+        Dim Done As New ManualResetEvent(False)
+        Jobs.Add(Sub()
+                     Dim OnIdle As EventHandler = Nothing
+                     OnIdle = Sub()
+                                  RemoveHandler System.Windows.Forms.Application.Idle, OnIdle
+                                  Try
+                                      Check()
+                                  Catch ex As Exception
+                                      Failure = ex
+                                  End Try
+                                  For Each Open As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
+                                      Open.Close()
+                                  Next
+                              End Sub
+                     AddHandler System.Windows.Forms.Application.Idle, OnIdle
+                     MyProject.Application.Run(Args)
+                     Done.Set()
+                 End Sub)
+        Assert.True(Done.WaitOne(60000))
         If Failure IsNot Nothing Then Throw Failure
     End Sub
 
@@ -90,19 +108,74 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
-    Public Sub WorkerThreadSeesChosenCipher()
-        Dim Plain As String = NewFile("batch.txt", {10, 20, 30, 40, 50})
-        MyProject.Forms.ENotes_Win.ChgCryptType(False)
-        Try
-            ' As in BatchEn_Win's worker, My.Forms gives that thread an ENotes_Win of its own.
-            Dim Worker As New Thread(Sub() MyProject.Forms.ENotes_Win.Crypt(Plain, Plain & ".enc", "key", True))
-            Worker.Start()
-            Worker.Join()
-            MyProject.Forms.ENotes_Win.Crypt(Plain & ".enc", Plain & ".dec", "key", False)
-            Assert.Equal(File.ReadAllBytes(Plain), File.ReadAllBytes(Plain & ".dec"))
-        Finally
-            MyProject.Forms.ENotes_Win.ChgCryptType(True)
-        End Try
+    Public Sub BatchEncryptsWithChosenCipherAndDecryptsIntoCustomDirectory()
+        Dim Plain As String() = {NewFile("a.txt", {10, 20, 30}), NewFile("b.bin", {40, 50})}
+        Dim Crypted As String() = {Path.Combine(Folder, "a(crypt).txt"), Path.Combine(Folder, "b(crypt).bin")}
+        Dim Custom As String = Directory.CreateDirectory(Path.Combine(Folder, "out")).FullName
+        RunProgram({}, Sub()
+                           MyProject.Forms.ENotes_Win.ChgType_Btn.PerformClick()
+                           MyProject.Forms.ChgType_Win.DESCrypt_RBtn.Checked = True
+                           MyProject.Forms.ChgType_Win.Ok_Btn.PerformClick()
+                           MyProject.Forms.ENotes_Win.BatchEn_Btn.PerformClick()
+                           Try
+                               With MyProject.Forms.BatchEn_Win
+                                   .ListBox1.Items.AddRange(Plain)
+                                   .Key_TB.Text = "batch key"
+                                   RunBatch(MyProject.Forms.BatchEn_Win)
+                                   ' The worker thread used Triple DES, so the files don't open as AES.
+                                   Assert.Throws(Of CryptographicException)(Sub() MyProject.Forms.ENotes_Win.AESCrypt("batch key", Crypted(0), Crypted(0) & ".aes", False))
+                                   .ListBox1.Items.Clear()
+                                   .ListBox1.Items.AddRange(Crypted)
+                                   .RadioButton4.Checked = True
+                                   .RadioButton2.Checked = True
+                                   .RichTextBox1.Text = Custom
+                                   RunBatch(MyProject.Forms.BatchEn_Win)
+                               End With
+                           Finally
+                               MyProject.Forms.ENotes_Win.ChgCryptType(True)
+                           End Try
+                       End Sub)
+        For Each Name As String In Plain
+            Assert.Equal(File.ReadAllBytes(Name), File.ReadAllBytes(Path.Combine(Custom, Path.GetFileName(Name))))
+        Next
+    End Sub
+
+    'Presses the batch window's Encrypt/Decrypt button and answers its "Finished!" box
+    Private Shared Sub RunBatch(ByVal Window As BatchEn_Win)
+        Dim Box As Process = Screen.ClickWhenShown("OK")
+        Window.Encrypt_Btn.PerformClick()
+        While Window.Crypt_BW.IsBusy
+            System.Windows.Forms.Application.DoEvents()
+        End While
+        Box.WaitForExit()
+    End Sub
+
+    <Fact>
+    Public Sub OneTimePadTextComesBackFromSavedCipherText()
+        Dim Saved As String = Path.Combine(Folder, "cipher.txt")
+        RunProgram({}, Sub()
+                           MyProject.Forms.ENotes_Win.OTP_Btn.PerformClick()
+                           With MyProject.Forms.OTP_Win
+                               .RichTextBox1.Text = "Meet at noon, bring 3 maps!"
+                               .Gen_Btn.PerformClick()
+                               .Encrypt_Btn.PerformClick()
+                               Assert.Equal(27, .RichTextBox3.Text.Length)
+                               Dim Dialog As Process = Screen.TypeWhenShown("Save As", Saved)
+                               Dim Box As Process = Screen.ClickWhenShown("OK")
+                               .SaveTxt_Btn.PerformClick()
+                               Dialog.WaitForExit()
+                               Box.WaitForExit()
+                               .RichTextBox1.Text = ""
+                               .RichTextBox3.Clear()
+                               ' As the Cypher Text box's drop handler loads a file
+                               .RichTextBox3.LoadFile(Saved, RichTextBoxStreamType.PlainText)
+                               .Decrypt_Btn.PerformClick()
+                               Assert.Equal("Meet at noon, bring 3 maps!", .RichTextBox1.Text)
+                               .RichTextBox2.AppendText("A")
+                               .Decrypt_Btn.PerformClick()
+                               Assert.Equal("", .RichTextBox1.Text)
+                           End With
+                       End Sub)
     End Sub
 
     <Fact>

@@ -119,7 +119,7 @@ Public Class OTP_Win
         Else
             Exit Sub
         End If
-        Me.RichTextBox3.SaveFile(SaveFileDialog, RichTextBoxStreamType.PlainText)
+        My.Computer.FileSystem.WriteAllText(SaveFileDialog, RichTextBox3.Text, False, System.Text.Encoding.Default)
         MsgBox("File Saved!")
     End Sub
 
