@@ -12,7 +12,10 @@ Public Class CryptTests
             Assert.DoesNotContain("my notes", Sealed)
             Assert.Equal(Sealed, Notes.Encrypt(Sealed, "Xsecret12", Mode))
             Assert.Equal("my notes", Notes.Decrypt(Sealed, "Xsecret12", Mode))
+            Assert.ThrowsAny(Of Exception)(Sub() Notes.Decrypt(Sealed, "Xwrong123", Mode))
         Next
+        ' DES takes 8 key bytes: a shorter key fails instead of giving "ENC" alone
+        Assert.ThrowsAny(Of Exception)(Sub() Notes.Encrypt("my notes", "Xshort", Encryption_Type.Two_Way_Encryption_None))
     End Sub
 
     <Fact>

@@ -140,10 +140,15 @@ Public Class ProgramTests
         Next
     End Sub
 
-    'Presses the batch window's Encrypt/Decrypt button and answers its "Finished!" box
+    'Presses the batch window's Encrypt/Decrypt button and answers its "Finished!" box. While the
+    'batch runs, a second press and a dropped file are turned away.
     Private Shared Sub RunBatch(ByVal Window As BatchEn_Win)
         Dim Box As Process = Screen.ClickWhenShown("OK")
+        Dim Count As Integer = Window.ListBox1.Items.Count
         Window.Encrypt_Btn.PerformClick()
+        Window.Encrypt_Btn.PerformClick()
+        Drop(Window.ListBox1, New DataObject(DataFormats.FileDrop, {"late.txt"}))
+        Assert.Equal(Count, Window.ListBox1.Items.Count)
         While Window.Crypt_BW.IsBusy
             System.Windows.Forms.Application.DoEvents()
         End While
@@ -174,6 +179,11 @@ Public Class ProgramTests
                                .RichTextBox2.AppendText("A")
                                .Decrypt_Btn.PerformClick()
                                Assert.Equal("", .RichTextBox1.Text)
+                               ' Letters outside the ANSI code page could not come back, so they aren't encrypted
+                               .RichTextBox1.Text = "Жук"
+                               .Gen_Btn.PerformClick()
+                               .Encrypt_Btn.PerformClick()
+                               Assert.Equal("", .RichTextBox3.Text)
                            End With
                        End Sub)
     End Sub
@@ -188,6 +198,13 @@ Public Class ProgramTests
                            Box.WaitForExit()
                            Assert.NotEqual(Key, File.ReadAllText(KeyFile))
                            Assert.Equal(Key, MyProject.Forms.ENotes_Win.OpenKey(KeyFile))
+                           MyProject.Forms.ENotes_Win.KeyGen_Btn.PerformClick()
+                           With MyProject.Forms.KeyGen_Win
+                               Drop(.RichTextBox1, New DataObject(DataFormats.FileDrop, {KeyFile}))
+                               Assert.Equal(Key, .RichTextBox1.Text)
+                               Drop(.RichTextBox1, New DataObject(DataFormats.Text, "typed key"))
+                               Assert.Equal(Key, .RichTextBox1.Text)
+                           End With
                        End Sub)
     End Sub
 
@@ -205,14 +222,37 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub OneTimePadFileComesBackForEveryByteValue()
-        Dim Window As OTPF_Win = MyProject.Forms.OTPF_Win
         Dim Plain As String = NewFile("all.bin", Enumerable.Range(0, 256).Select(Function(I) CByte(I)).ToArray())
-        Dim Key As String = Window.WordGen1(256)
-        Assert.True(Window.CryptFile(Plain, Key, Plain & ".otp", True))
-        Assert.NotEqual(File.ReadAllBytes(Plain), File.ReadAllBytes(Plain & ".otp"))
-        Assert.True(Window.CryptFile(Plain & ".otp", Key, Plain & ".back", False))
-        Assert.Equal(File.ReadAllBytes(Plain), File.ReadAllBytes(Plain & ".back"))
-        Assert.False(Window.CryptFile(Plain, Key & "A", Plain & ".short", True))
-        Assert.False(File.Exists(Plain & ".short"))
+        RunProgram({}, Sub()
+                           MyProject.Forms.ENotes_Win.OTPF_Btn.PerformClick()
+                           With MyProject.Forms.OTPF_Win
+                               .RichTextBox1.Text = Plain
+                               .GenKey_Btn.PerformClick()
+                               ' A second press while the five workers run is turned away
+                               .GenKey_Btn.PerformClick()
+                               While .Timer1.Enabled
+                                   System.Windows.Forms.Application.DoEvents()
+                               End While
+                               Assert.True(.GenKey_Btn.Enabled)
+                               Dim Key As String = .RichTextBox2.Text
+                               Assert.True(.CryptFile(Plain, Key, Plain & ".otp", True))
+                               Assert.NotEqual(File.ReadAllBytes(Plain), File.ReadAllBytes(Plain & ".otp"))
+                               Assert.True(.CryptFile(Plain & ".otp", Key, Plain & ".back", False))
+                               Assert.Equal(File.ReadAllBytes(Plain), File.ReadAllBytes(Plain & ".back"))
+                               Assert.False(.CryptFile(Plain, Key & "A", Plain & ".short", True))
+                               Assert.False(File.Exists(Plain & ".short"))
+                           End With
+                       End Sub)
+    End Sub
+
+    'Drops Data on Box as a drag from another window does: only on a drop target, and only when
+    'its DragEnter takes the data
+    Private Shared Sub Drop(ByVal Box As Control, ByVal Data As DataObject)
+        If Box.AllowDrop Then
+            Dim Args As New DragEventArgs(Data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+            Dim OnDrag = Function(Name As String) GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, {Args})
+            OnDrag("OnDragEnter")
+            If Args.Effect <> DragDropEffects.None Then OnDrag("OnDragDrop")
+        End If
     End Sub
 End Class

@@ -157,6 +157,9 @@ Public Class BatchEn_Win
             If Me.ListBox1.Items.Count <> 0 Then
                 Me.Remove_Btn.Enabled = False
                 Me.Clear_Btn.Enabled = False
+                Me.Encrypt_Btn.Enabled = False
+                Me.ListBox1.AllowDrop = False
+                Progress = 0
                 Me.ProgressBar1.Visible = True
                 Me.Crypt_Timer.Start()
                 ' DoWork runs on a worker thread. RunWorkerCompleted re-enables the buttons and
@@ -180,7 +183,7 @@ Public Class BatchEn_Win
         Dim ErrCount As Integer = 0
 
         If Me.ListBox1.Items.Count <> 0 Then
-            If Key_TB.Text <> "" Then
+            If Key <> "" Then
                 For Each ITEM As String In Me.ListBox1.Items
                     FullName = My.Computer.FileSystem.GetName(ITEM)
                     If System.IO.File.Exists(ITEM) Then
@@ -231,6 +234,7 @@ Public Class BatchEn_Win
         Dim FullName As String = ""
         Dim NewName As String = ""
         Dim Cnt As Integer = 0
+        Dim ErrCount As Integer = 0
 
         If Me.ListBox1.Items.Count <> 0 Then
             If Not Key = "" Then
@@ -243,6 +247,7 @@ Public Class BatchEn_Win
                                     NewName = Dir & "\" & GetOrgName(FullName)
                                     ENotes_Win.Crypt(ITEM, NewName, Key, False)
                                 Catch
+                                    ErrCount = ErrCount + 1
                                 End Try
                             Else
                                 MsgBox("That directory does not exist")
@@ -253,6 +258,7 @@ Public Class BatchEn_Win
                                 NewName = My.Computer.FileSystem.GetParentPath(ITEM) & "\" & GetOrgName(FullName)
                                 ENotes_Win.Crypt(ITEM, NewName, Key, False)
                             Catch
+                                ErrCount = ErrCount + 1
                             End Try
 
                         End If
@@ -263,6 +269,9 @@ Public Class BatchEn_Win
                     Progress = (Cnt / Me.ListBox1.Items.Count) * 100
                 Next
                 MsgBox("Finished!")
+                If ErrCount <> 0 Then
+                    MsgBox(ErrCount & " files could not be decrypted")
+                End If
             End If
         End If
     End Sub
@@ -314,6 +323,8 @@ Public Class BatchEn_Win
     Private Sub Crypt_BW_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles Crypt_BW.RunWorkerCompleted
         Me.Remove_Btn.Enabled = True
         Me.Clear_Btn.Enabled = True
+        Me.Encrypt_Btn.Enabled = True
+        Me.ListBox1.AllowDrop = True
         Me.ProgressBar1.Visible = False
 
         Me.Crypt_Timer.Stop()

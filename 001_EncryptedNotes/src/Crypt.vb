@@ -24,6 +24,7 @@ Public Class Crypt
             output = Convert.ToBase64String(ms.ToArray())
 
         Catch
+            Throw
         End Try
 
         Return output
@@ -48,6 +49,7 @@ Public Class Crypt
             Dim encoding As System.Text.Encoding = System.Text.Encoding.UTF8
             output = encoding.GetString(ms.ToArray())
         Catch
+            Throw
         End Try
 
         Return output

@@ -183,6 +183,11 @@ Public Class OTPF_Win
         For counter = 0 To 4
             Finish(counter) = False
         Next counter
+        Progress1 = 0
+        Progress2 = 0
+        Progress3 = 0
+        Progress4 = 0
+        Progress5 = 0
 
         Dim BitLengthTemp As Long = 0
 
@@ -207,8 +212,9 @@ Public Class OTPF_Win
             Loop
 
             Randomize(Rnd())
-            ' RunWorkerAsync throws if a worker is still busy, so this must not run again until
-            ' all five have finished.
+            ' RunWorkerAsync throws if a worker is still busy, so Generate Key stays disabled
+            ' until all five have finished (EndKeyGen).
+            GenKey_Btn.Enabled = False
             KeyGen_BW1.RunWorkerAsync()
             Randomize(Rnd())
             KeyGen_BW2.RunWorkerAsync()
@@ -228,6 +234,7 @@ Public Class OTPF_Win
         Key = Key1 + Key2 + Key3 + Key4 + Key5
 
         RichTextBox2.Text = Key
+        GenKey_Btn.Enabled = True
     End Sub
 
     Function FinishCheck() As Boolean

@@ -38,6 +38,9 @@ Public Class OTP_Win
         For i As Integer = 1 To PlainText.Length
             PlainTextChar = CChar(Mid(PlainText, i, 1))
             PlainTextAsc = Asc(PlainTextChar)
+            If Chr(PlainTextAsc) <> PlainTextChar Then 'outside the ANSI code page, it could not come back
+                Return ""
+            End If
             KeyChar = CChar(Mid(Key, i, 1))
             KeyAsc = Asc(KeyChar)
             KeyResult = PlainTextAsc + KeyAsc
@@ -124,15 +127,27 @@ Public Class OTP_Win
     End Sub
 
     Private Sub RichTextBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox1.DragEnter
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub RichTextBox2_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox2.DragEnter
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub RichTextBox3_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox3.DragEnter
-        e.Effect = DragDropEffects.Copy
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
     End Sub
 
     Private Sub RichTextBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox1.DragDrop
