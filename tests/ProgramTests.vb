@@ -226,7 +226,7 @@ Public Class ProgramTests
         RunProgram({}, Sub()
                            MyProject.Forms.ENotes_Win.OTPF_Btn.PerformClick()
                            With MyProject.Forms.OTPF_Win
-                               .RichTextBox1.Text = Plain
+                               Drop(.RichTextBox1, New DataObject(DataFormats.FileDrop, {Plain}))
                                .GenKey_Btn.PerformClick()
                                ' A second press while the five workers run is turned away
                                .GenKey_Btn.PerformClick()

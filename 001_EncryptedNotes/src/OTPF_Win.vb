@@ -155,6 +155,14 @@ Public Class OTPF_Win
         RichTextBox1.Text = e.Data.GetData(DataFormats.FileDrop).GetValue(0).ToString
     End Sub
 
+    Private Sub RichTextBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox1.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
 
     Private Sub OTPF_Win_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         RichTextBox1.AllowDrop = True
