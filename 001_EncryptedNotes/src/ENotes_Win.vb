@@ -110,7 +110,7 @@ Public Class ENotes_Win
     End Function
 
     Public Sub ErrMsg(ByVal Message As String)
-        MsgBox(Message, 0, "Encrypted Notes")
+        MsgBox(Message, MsgBoxStyle.OkOnly, "Encrypted Notes")
     End Sub
 
     Public Sub ErrLog(ByVal Text As String)

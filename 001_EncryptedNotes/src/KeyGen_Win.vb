@@ -5,9 +5,6 @@ Public Class KeyGen_Win
     Dim HomeDir As String = MD & "\AlveRix\Encrypted Notes\"
     Dim Data As String = HomeDir & "Data\"
     Dim TempFile1 As String = Data & "TempFile1.txt"
-    Dim TempFile2 As String = Data & "TempFile2.txt"
-    Dim File1 As String
-    Dim CKey As String
 
     Dim Key As String
     Dim Num As Integer
@@ -16,7 +13,7 @@ Public Class KeyGen_Win
 
     Private Shared ReadOnly KeyRng As RandomNumberGenerator = RandomNumberGenerator.Create()
 
-    Private Sub RichTextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox2.TextChanged
+    Private Sub RichTextBox2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox2.TextChanged
         If RichTextBox2.Text <> "" Then
             Save_Btn.Visible = True
         Else
@@ -30,7 +27,7 @@ Public Class KeyGen_Win
             Num = Convert.ToInt32(NumericUpDown1.Value)
             BackgroundWorker1.RunWorkerAsync()
         Else
-            MsgBox("A key is already being generated", 0, "Encrypted Notes")
+            MsgBox("A key is already being generated", MsgBoxStyle.OkOnly, "Encrypted Notes")
         End If
         
     End Sub
@@ -51,7 +48,6 @@ Public Class KeyGen_Win
         Dim Word As String = ""
         For Index = 1 To Length
             RandomNumber = NextKeyNumber(36)
-            RandomNumber = RandomNumber
             Select Case RandomNumber
                 Case 1
                     temp = "A"
@@ -125,14 +121,10 @@ Public Class KeyGen_Win
                     temp = "9"
                 Case 36
                     temp = "0"
-                Case Is = ""
-                    temp = ""
                 Case Else
                     temp = ""
             End Select
             Word = Word + temp
-            temp = ""
-            RandomNumber = Nothing
         Next Index
         Return Word
     End Function
@@ -143,12 +135,8 @@ Public Class KeyGen_Win
         Dim Word As String = ""
         For Index = 1 To Length
             RandomNumber = NextKeyNumber(255)
-            RandomNumber = RandomNumber
-            temp = ""
-            temp = System.Char.ToString(Chr(RandomNumber))
+            temp = Chr(RandomNumber)
             Word = Word + temp
-            temp = ""
-            RandomNumber = Nothing
         Next Index
         Return Word
     End Function
@@ -179,7 +167,7 @@ Public Class KeyGen_Win
             My.Computer.FileSystem.WriteAllText(TempFile1, Key, False)
             ENotes_Win.AESCrypt(KeyFileKey, TempFile1, Location, True)
             My.Computer.FileSystem.DeleteFile(TempFile1)
-            MsgBox("Saved Key!", 0, "ENotes - Saved Key")
+            MsgBox("Saved Key!", MsgBoxStyle.OkOnly, "ENotes - Saved Key")
         Catch ex As Exception
             ENotes_Win.ErrMsg("Save key failed")
             ENotes_Win.ErrLog(ex.ToString)
@@ -210,8 +198,7 @@ Public Class KeyGen_Win
     End Sub
 
 
-    Private Sub RichTextBox1_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RichTextBox1.TextChanged
-        ENotes_Win.Password_TB.Text = RichTextBox1.Text
+    Private Sub RichTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RichTextBox1.TextChanged
         ENotes_Win.UpdateKeys(RichTextBox1.Text)
     End Sub
 
