@@ -33,20 +33,11 @@ Public Class OTPF_Win
     Function WordGen1(ByVal Length As Long) As String
 
         Dim temp As String = ""
-        Dim holder As String
-        Dim holder1 As Integer
         Dim counter As Long
-        Dim counter2 As Integer
         For counter = 1 To Length
-            holder1 = RandomKeyByte()
-            counter2 = holder1
-            holder = ""
             ' Chr maps values above 127 through the system ANSI code page, so one key character
             ' stands for one byte value.
-            holder = Chr(counter2)
-            temp = temp + holder
-            holder = ""
-            holder1 = 0
+            temp = temp + Chr(RandomKeyByte())
 
             ' Each worker reports only its own share, from 0 to 20, so the five shares sum to at
             ' most 100. For example, 3 of 7 bytes gives (3 / 7) * 20, which rounds to 9.
@@ -60,18 +51,9 @@ Public Class OTPF_Win
     Function WordGen2(ByVal Length As Long) As String
 
         Dim temp As String = ""
-        Dim holder As String
-        Dim holder1 As Integer
         Dim counter As Long
-        Dim counter2 As Integer
         For counter = 1 To Length
-            holder1 = RandomKeyByte()
-            counter2 = holder1
-            holder = ""
-            holder = Chr(counter2)
-            temp = temp + holder
-            holder = ""
-            holder1 = 0
+            temp = temp + Chr(RandomKeyByte())
 
             Progress2 = (counter / Length) * 20
         Next counter
@@ -83,18 +65,9 @@ Public Class OTPF_Win
     Function WordGen3(ByVal Length As Long) As String
 
         Dim temp As String = ""
-        Dim holder As String
-        Dim holder1 As Integer
         Dim counter As Long
-        Dim counter2 As Integer
         For counter = 1 To Length
-            holder1 = RandomKeyByte()
-            counter2 = holder1
-            holder = ""
-            holder = Chr(counter2)
-            temp = temp + holder
-            holder = ""
-            holder1 = 0
+            temp = temp + Chr(RandomKeyByte())
 
             Progress3 = (counter / Length) * 20
         Next counter
@@ -106,18 +79,9 @@ Public Class OTPF_Win
     Function WordGen4(ByVal Length As Long) As String
 
         Dim temp As String = ""
-        Dim holder As String
-        Dim holder1 As Integer
         Dim counter As Long
-        Dim counter2 As Integer
         For counter = 1 To Length
-            holder1 = RandomKeyByte()
-            counter2 = holder1
-            holder = ""
-            holder = Chr(counter2)
-            temp = temp + holder
-            holder = ""
-            holder1 = 0
+            temp = temp + Chr(RandomKeyByte())
 
             Progress4 = (counter / Length) * 20
         Next counter
@@ -129,18 +93,9 @@ Public Class OTPF_Win
     Function WordGen5(ByVal Length As Long) As String
 
         Dim temp As String = ""
-        Dim holder As String
-        Dim holder1 As Integer
         Dim counter As Long
-        Dim counter2 As Integer
         For counter = 1 To Length
-            holder1 = RandomKeyByte()
-            counter2 = holder1
-            holder = ""
-            holder = Chr(counter2)
-            temp = temp + holder
-            holder = ""
-            holder1 = 0
+            temp = temp + Chr(RandomKeyByte())
 
             Progress5 = (counter / Length) * 20
         Next counter
@@ -219,18 +174,13 @@ Public Class OTPF_Win
                 BitLength5 = BitLength5 + 1
             Loop
 
-            Randomize(Rnd())
             ' RunWorkerAsync throws if a worker is still busy, so Generate Key stays disabled
             ' until all five have finished (EndKeyGen).
             GenKey_Btn.Enabled = False
             KeyGen_BW1.RunWorkerAsync()
-            Randomize(Rnd())
             KeyGen_BW2.RunWorkerAsync()
-            Randomize(Rnd())
             KeyGen_BW3.RunWorkerAsync()
-            Randomize(Rnd())
             KeyGen_BW4.RunWorkerAsync()
-            Randomize(Rnd())
             KeyGen_BW5.RunWorkerAsync()
 
         End If
@@ -259,27 +209,22 @@ Public Class OTPF_Win
     End Function
 
     Private Sub KeyGen_BW1_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles KeyGen_BW1.DoWork
-        Randomize(Rnd())
         Key1 = WordGen1(BitLength1)
     End Sub
 
     Private Sub KeyGen_BW2_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles KeyGen_BW2.DoWork
-        Randomize(Rnd())
         Key2 = WordGen2(BitLength2)
     End Sub
 
     Private Sub KeyGen_BW3_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles KeyGen_BW3.DoWork
-        Randomize(Rnd())
         Key3 = WordGen3(BitLength3)
     End Sub
 
     Private Sub KeyGen_BW4_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles KeyGen_BW4.DoWork
-        Randomize(Rnd())
         Key4 = WordGen4(BitLength4)
     End Sub
 
     Private Sub KeyGen_BW5_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles KeyGen_BW5.DoWork
-        Randomize(Rnd())
         Key5 = WordGen5(BitLength5)
     End Sub
 
