@@ -28,7 +28,7 @@ Public Class OTP_Win
         If PlainText.Length <> Key.Length Then
             Return ""
         End If
-        Dim EncrytedText As String = ""
+        Dim EncryptedText As String = ""
         Dim PlainTextAsc As Integer = 0
         Dim KeyAsc As Integer = 0
         Dim PlainTextChar As Char = Nothing
@@ -45,9 +45,9 @@ Public Class OTP_Win
             KeyAsc = Asc(KeyChar)
             KeyResult = PlainTextAsc + KeyAsc
             ConvertCharResult = Chr(Modular(KeyResult, 255))
-            EncrytedText = EncrytedText & ConvertCharResult
+            EncryptedText = EncryptedText & ConvertCharResult
         Next i
-        Return EncrytedText
+        Return EncryptedText
     End Function
 
     ''' <summary>This is an implementation of a one-time pad encryption</summary>
@@ -102,13 +102,13 @@ Public Class OTP_Win
         SaveFileDialog1.InitialDirectory = MD
         SaveFileDialog1.Filter = "ENotes OTP Key files (.otpcrypt)|*.otpcrypt"
         SaveFileDialog1.ShowDialog()
-        Dim SaveFileDialog As String
+        Dim KeyFile As String
         If SaveFileDialog1.FileName <> "" Then
-            SaveFileDialog = SaveFileDialog1.FileName
+            KeyFile = SaveFileDialog1.FileName
         Else
             Exit Sub
         End If
-        KeyGen_Win.SaveKey(RichTextBox2.Text, SaveFileDialog)
+        KeyGen_Win.SaveKey(RichTextBox2.Text, KeyFile)
     End Sub
 
     Private Sub SaveTxt_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveTxt_Btn.Click
@@ -116,13 +116,13 @@ Public Class OTP_Win
         SaveFileDialog1.Filter = "Text Files (.txt)|*.txt|All Files|*.*"
         SaveFileDialog1.InitialDirectory = MD
         SaveFileDialog1.ShowDialog()
-        Dim SaveFileDialog As String
+        Dim TextFile As String
         If SaveFileDialog1.FileName <> "" Then
-            SaveFileDialog = SaveFileDialog1.FileName
+            TextFile = SaveFileDialog1.FileName
         Else
             Exit Sub
         End If
-        My.Computer.FileSystem.WriteAllText(SaveFileDialog, RichTextBox3.Text, False, System.Text.Encoding.Default)
+        My.Computer.FileSystem.WriteAllText(TextFile, RichTextBox3.Text, False, System.Text.Encoding.Default)
         MsgBox("File Saved!")
     End Sub
 
@@ -151,21 +151,21 @@ Public Class OTP_Win
     End Sub
 
     Private Sub RichTextBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox1.DragDrop
-        Dim files As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
-        Dim afile As String = My.Computer.FileSystem.GetName(files)
-        If afile.Contains(".") Then
-            RichTextBox1.Text = My.Computer.FileSystem.ReadAllText(files)
+        Dim DroppedFile As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
+        Dim FileName As String = My.Computer.FileSystem.GetName(DroppedFile)
+        If FileName.Contains(".") Then
+            RichTextBox1.Text = My.Computer.FileSystem.ReadAllText(DroppedFile)
         Else
             MsgBox("Only files are allowed")
         End If
     End Sub
 
     Private Sub RichTextBox2_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox2.DragDrop
-        Dim files As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
-        Dim afile As String = My.Computer.FileSystem.GetName(files)
-        If IO.File.Exists(files) Then
-            If afile.Contains(".otpcrypt") Then
-                RichTextBox2.Text = ENotes_Win.OpenKey(files)
+        Dim DroppedFile As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
+        Dim FileName As String = My.Computer.FileSystem.GetName(DroppedFile)
+        If IO.File.Exists(DroppedFile) Then
+            If FileName.Contains(".otpcrypt") Then
+                RichTextBox2.Text = ENotes_Win.OpenKey(DroppedFile)
             Else
                 MsgBox("Invalid Key file")
             End If
@@ -173,10 +173,10 @@ Public Class OTP_Win
     End Sub
 
     Private Sub RichTextBox3_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RichTextBox3.DragDrop
-        Dim files As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
-        Dim afile As String = My.Computer.FileSystem.GetName(files)
-        If afile.Contains(".") Then
-            RichTextBox3.LoadFile(files, RichTextBoxStreamType.PlainText)
+        Dim DroppedFile As String = CType(e.Data.GetData(DataFormats.FileDrop), Array).GetValue(0).ToString
+        Dim FileName As String = My.Computer.FileSystem.GetName(DroppedFile)
+        If FileName.Contains(".") Then
+            RichTextBox3.LoadFile(DroppedFile, RichTextBoxStreamType.PlainText)
         Else
             MsgBox("Only files are allowed")
         End If
