@@ -12,20 +12,15 @@ Public Class Crypt
         Dim IV() As Byte = {&H12, &H34, &H56, &H78, &H90, &HAB, &HCD, &HEF}
         Dim inputByteArray() As Byte
         Dim output As String = ""
-        Try
-            byKey = System.Text.Encoding.UTF8.GetBytes(Left(_KeyString, 8))
+        byKey = System.Text.Encoding.UTF8.GetBytes(Left(_KeyString, 8))
 
-            Dim des As New DESCryptoServiceProvider()
-            inputByteArray = System.Text.Encoding.UTF8.GetBytes(_NotEncryptedString)
-            Dim ms As New MemoryStream()
-            Dim cs As New CryptoStream(ms, des.CreateEncryptor(byKey, IV), CryptoStreamMode.Write)
-            cs.Write(inputByteArray, 0, inputByteArray.Length)
-            cs.FlushFinalBlock()
-            output = Convert.ToBase64String(ms.ToArray())
-
-        Catch
-            Throw
-        End Try
+        Dim des As New DESCryptoServiceProvider()
+        inputByteArray = System.Text.Encoding.UTF8.GetBytes(_NotEncryptedString)
+        Dim ms As New MemoryStream()
+        Dim cs As New CryptoStream(ms, des.CreateEncryptor(byKey, IV), CryptoStreamMode.Write)
+        cs.Write(inputByteArray, 0, inputByteArray.Length)
+        cs.FlushFinalBlock()
+        output = Convert.ToBase64String(ms.ToArray())
 
         Return output
 
@@ -35,22 +30,17 @@ Public Class Crypt
 
         Dim byKey() As Byte = Nothing
         Dim IV() As Byte = {&H12, &H34, &H56, &H78, &H90, &HAB, &HCD, &HEF}
-        Dim inputByteArray(_EncryptedString.Length) As Byte
+        Dim inputByteArray() As Byte
         Dim output As String = ""
 
-        Try
-            byKey = System.Text.Encoding.UTF8.GetBytes(Left(_KeyString, 8))
-            Dim des As New DESCryptoServiceProvider()
-            inputByteArray = Convert.FromBase64String(_EncryptedString)
-            Dim ms As New MemoryStream()
-            Dim cs As New CryptoStream(ms, des.CreateDecryptor(byKey, IV), CryptoStreamMode.Write)
-            cs.Write(inputByteArray, 0, inputByteArray.Length)
-            cs.FlushFinalBlock()
-            Dim encoding As System.Text.Encoding = System.Text.Encoding.UTF8
-            output = encoding.GetString(ms.ToArray())
-        Catch
-            Throw
-        End Try
+        byKey = System.Text.Encoding.UTF8.GetBytes(Left(_KeyString, 8))
+        Dim des As New DESCryptoServiceProvider()
+        inputByteArray = Convert.FromBase64String(_EncryptedString)
+        Dim ms As New MemoryStream()
+        Dim cs As New CryptoStream(ms, des.CreateDecryptor(byKey, IV), CryptoStreamMode.Write)
+        cs.Write(inputByteArray, 0, inputByteArray.Length)
+        cs.FlushFinalBlock()
+        output = System.Text.Encoding.UTF8.GetString(ms.ToArray())
 
         Return output
 
@@ -63,24 +53,18 @@ Public Class Crypt
         Select Case encType
             Case Encryption_Type.One_Way_Encryption_Hash
 
-                Dim hashed As String
-                hashed = PostQuantum.DoubleRC6Encrypt(text, pw, po)
-                Return hashed
+                Return PostQuantum.DoubleRC6Encrypt(text, pw, po)
             Case Encryption_Type.Two_Way_Encryption_None
 
                 If Not Value_Encrypted(text) Then
-                    Dim encrypted As String
-                    encrypted = "ENC" & Crypt(text, Right(pw, pw.Length - 1))
-
-                    Encrypt = encrypted
+                    Encrypt = "ENC" & Crypt(text, Right(pw, pw.Length - 1))
                 Else
                     Encrypt = text
                 End If
 
             Case Encryption_Type.Two_Way_Encryption_AES
                 If Not Value_Encrypted(text) Then
-                    Dim encrypted As String = PostQuantum.DoubleRC6Encrypt(text, pw)
-                    Encrypt = encrypted
+                    Encrypt = PostQuantum.DoubleRC6Encrypt(text, pw)
                 Else
                     Encrypt = text
                 End If
