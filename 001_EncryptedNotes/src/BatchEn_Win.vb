@@ -71,12 +71,12 @@ Public Class BatchEn_Win
     ''' </summary>
     Function GetName(ByVal FileName As String) As String
         Dim Index As Integer = FileName.Length
-        Dim Chr As Integer = 0
+        Dim Position As Integer = 0
         For Each Character In FileName
             If Character = "." Then
-                Index = Chr
+                Index = Position
             End If
-            Chr = Chr + 1
+            Position = Position + 1
         Next
         Return FileName.Remove(Index, FileName.Length - Index)
     End Function
