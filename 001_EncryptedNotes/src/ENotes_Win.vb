@@ -80,7 +80,7 @@ Public Class ENotes_Win
         If Encrypt Then
             RandomNumberGenerator.Create().GetBytes(Salt)
         Else
-            Array.Copy(Bytes, Salt, 16)
+            Array.Copy(Bytes, Salt, Salt.Length)
         End If
         Dim Derive As New Rfc2898DeriveBytes(Key, Salt)
         Alg.Key = Derive.GetBytes(Alg.KeySize \ 8)
@@ -89,8 +89,8 @@ Public Class ENotes_Win
         If Encrypt Then
             Bytes = Alg.CreateEncryptor().TransformFinalBlock(Bytes, 0, Bytes.Length)
             File.WriteAllBytes(OutFile, Salt.Concat(Check).Concat(Bytes).ToArray())
-        ElseIf Check.SequenceEqual(Bytes.Skip(16).Take(8)) Then
-            File.WriteAllBytes(OutFile, Alg.CreateDecryptor().TransformFinalBlock(Bytes, 24, Bytes.Length - 24))
+        ElseIf Check.SequenceEqual(Bytes.Skip(Salt.Length).Take(Check.Length)) Then
+            File.WriteAllBytes(OutFile, Alg.CreateDecryptor().TransformFinalBlock(Bytes, Salt.Length + Check.Length, Bytes.Length - Salt.Length - Check.Length))
         Else
             Throw New CryptographicException("Wrong key")
         End If
