@@ -6,7 +6,7 @@ Public Class ENSetup_Win
     Dim MD As String = My.Computer.FileSystem.SpecialDirectories.MyDocuments
     Dim ProgramPath As String = MD & "\AlveRix\" & ProgName & "\"
     Dim ProgData As String = ProgramPath & "ProgData\"
-    Private Sub NSetupWin_Load(sender As System.Object, e As System.EventArgs) Handles MyClass.Load
+    Private Sub ENSetup_Win_Load(sender As System.Object, e As System.EventArgs) Handles MyClass.Load
         NewVersion()
         Version()
         ' The uninstall box is shown only when the installed exe is present.
